@@ -1,6 +1,7 @@
 Imports System.Xml
 Imports System.Xml.Schema
 
+Namespace Global.BibliotecaValidador
 Public Class XMLHelper
 
     ''' <summary>
@@ -107,7 +108,7 @@ Public Class XMLHelper
         End Get
     End Property
 
-    Public ReadOnly Property SubTipoFichero As TipoArchivo
+    Public ReadOnly Property SubTipoFichero As SubTipoArchivo
         Get
             Return _subTipoArchivo
         End Get
@@ -506,9 +507,9 @@ Public Class XMLHelper
 
     Private Function caracteresProhibidos(ByVal cadena As String) As String
         Try
-            ' Environment.NewLine is checked before a lone CR so a CR LF pair gets its own label.
+            ' The CR LF pair is checked before a lone CR so it gets its own label.
             ' A lone LF is not flagged.
-            If cadena.IndexOf(Environment.NewLine) >= 0 Then
+            If cadena.IndexOf(ControlChars.CrLf) >= 0 Then
                 ' Returns label text for the error message, not the character found.
                 Return ("&#xD &#xA")
 
@@ -521,3 +522,4 @@ Public Class XMLHelper
         End Try
     End Function
 End Class
+End Namespace

@@ -70,7 +70,7 @@ Public Class main
                                 lbRegistros.Text = "ERROR: Registros en Cabecera:" & xmlHelper.Registros_cabecera.ToString() & ", Distintos al número real: "
                             ElseIf err = "Tipo de fichero no válido." Then
                                 lbTipoFichero.ForeColor = Color.Red
-                                lbTipoFichero.Text = "ERROR: " & xmlHelper.TipoFichero_cabecera.ToString() & " No es un nombre válido. "
+                                lbTipoFichero.Text = "ERROR: " & xmlHelper.TipoFichero_cabecera & " No es un nombre válido. "
                             End If
                             lbErrores.Text &= err & vbCrLf
 
@@ -94,7 +94,7 @@ Public Class main
                     ' Only filled when no type error message was already written, so the error
                     ' text is kept.
                     If lbTipoFichero.Text = String.Empty Then
-                        lbTipoFichero.Text = xmlHelper.TipoFichero_cabecera.ToString()
+                        lbTipoFichero.Text = xmlHelper.TipoFichero_cabecera
                     End If
                 Else
                     lbErrores.ForeColor = Color.Red
