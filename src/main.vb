@@ -30,6 +30,7 @@ Public Class main
 
     Private Sub btnValidar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnValidar.Click
         Dim Ruta As String
+        Dim fileXML As Stream = Nothing
         Dim xmlHelper As New XMLHelper
         Dim utf8 As System.Text.UTF8Encoding = New UTF8Encoding(True)
         Try
@@ -46,7 +47,7 @@ Public Class main
                 btnCopiar.Enabled = False
                 lbRegistros.ForeColor = Color.Black
                 lbTipoFichero.ForeColor = Color.Black
-                Dim fileXML As Stream = File.OpenRead(Ruta)
+                fileXML = File.OpenRead(Ruta)
                 ' 20480 KB × 1024 = 20,971,520 bytes (20 MB); a file of that size or larger is
                 ' rejected without validation.
                 If fileXML.Length < 20480L * 1024L Then
@@ -106,6 +107,9 @@ Public Class main
 
         Catch ex As Exception
             MsgBox(ex.Message)
+        Finally
+            ' The file is closed after each validation, so it is not kept open or locked.
+            If fileXML IsNot Nothing Then fileXML.Close()
         End Try
 
     End Sub

@@ -65,6 +65,8 @@ Public Class MainTests
         Assert.Equal(CStr(#12/1/2026#), ventana.lbFecha.Text)
         Assert.Equal("FORMATO DEL XML CORRECTO.", ventana.lbErrores.Text)
         Assert.False(ventana.btnCopiar.Enabled)
+        ' Validar releases the file: it opens now for writing alone.
+        File.Open(ventana.txtRuta.Text, FileMode.Open, FileAccess.ReadWrite, FileShare.None).Close()
     End Sub
 
     <Fact>
