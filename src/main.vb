@@ -32,7 +32,6 @@ Public Class main
         Dim Ruta As String
         Dim fileXML As Stream = Nothing
         Dim xmlHelper As New XMLHelper
-        Dim utf8 As System.Text.UTF8Encoding = New UTF8Encoding(True)
         Try
 
             Ruta = Trim(txtRuta.Text)
